@@ -29,6 +29,13 @@ Public Class MELTENEX2000
 
     End Sub
 
+    Protected Overrides Sub KeyDownF4()
+
+        ' 削除
+        btnDelete_Click(btnDelete, EventArgs.Empty)
+
+    End Sub
+
     Protected Overrides Sub KeyDownF5()
 
         ' 検索
@@ -162,6 +169,8 @@ Public Class MELTENEX2000
             ' Fills the grid's DataSource, which relies on InitializeForm having set it to a
             ' DataTable.
             db.GetDataAll(dgvItem.DataSource, $"SELECT * FROM m_item{GetFilterConditions()}")
+            ' 取得した列を一覧に結び付け直す(Monoの一覧は結び付け後に増えた列を表示しない)
+            dgvItem.DataSource = dgvItem.DataSource.Copy()
 
         Catch ex As Exception
             MELTENEXMessage.ShowErrorDialog("品目マスタの検索に失敗しました。" + vbCrLf + ex.Message, "", True)

@@ -154,6 +154,8 @@ Public Class MELTENEX3000
 
             ' データ取得
             dbif.GetDataAll(dgvStock.DataSource, sql)
+            ' 取得した列を一覧に結び付け直す(Monoの一覧は結び付け後に増えた列を表示しない)
+            dgvStock.DataSource = dgvStock.DataSource.Copy()
 
         Catch ex As Exception
             MELTENEXMessage.ShowErrorDialog("在庫情報の検索に失敗しました。" & vbCrLf & ex.Message, "", True)

@@ -490,6 +490,7 @@ Partial Class MELTENEX3100
         Me.Controls.Add(Me.btnUpdate)
         Me.Controls.Add(Me.btnDelete)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.KeyPreview = True
         Me.Margin = New System.Windows.Forms.Padding(8, 6, 8, 6)
         Me.MinimumSize = New System.Drawing.Size(870, 800)
         Me.Name = "MELTENEX3100"
