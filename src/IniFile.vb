@@ -19,15 +19,15 @@ Public Class IniFile
     Private sDllBuff As String
     Private sIniFile As String = ""
 
-    <DllImport("KERNEL32", EntryPoint:="GetPrivateProfileString", CharSet:=CharSet.Auto)>
+    <DllImport("KERNEL32", EntryPoint:="GetPrivateProfileString", CharSet:=CharSet.Unicode)>
     Private Shared Function GetPrivateProfileString(ByVal lpAppName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As String, ByVal nSize As Integer, ByVal iniFilename As String) As Integer
     End Function
 
-    <DllImport("KERNEL32", EntryPoint:="GetPrivateProfileInt", CharSet:=CharSet.Auto)>
+    <DllImport("KERNEL32", EntryPoint:="GetPrivateProfileInt", CharSet:=CharSet.Unicode)>
     Private Shared Function GetPrivateProfileInt(ByVal lpAppName As String, ByVal lpKeyName As String, ByVal nDefault As Integer, ByVal lpFileName As String) As Integer
     End Function
 
-    <DllImport("KERNEL32", EntryPoint:="WritePrivateProfileString", CharSet:=CharSet.Auto)>
+    <DllImport("KERNEL32", EntryPoint:="WritePrivateProfileString", CharSet:=CharSet.Unicode)>
     Private Shared Function WritePrivateProfileString(ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
     End Function
 
