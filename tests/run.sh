@@ -5,7 +5,7 @@ cd "$(dirname "$0")/.."
 data=$(mktemp -d)
 pid=$(stubs/SqlServer/start.sh "$data/test.db") || exit 1
 if [ -z "$DISPLAY" ]; then run="xvfb-run -a"; fi
-$run dotnet test tests/EquipInvMgr.Tests
+$run dotnet test tests/EquipInvMgr.Tests --blame-hang-timeout 120s
 status=$?
 kill $pid
 rm -rf "$data"
