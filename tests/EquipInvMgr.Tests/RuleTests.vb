@@ -3,10 +3,11 @@
 ''' arguments, the INI defaults and the item file's failures.
 ''' </summary>
 Public Class RuleTests
-    Private ReadOnly db As New SqlDbIf(False)
+    Private ReadOnly db As SqlDbIf
 
     Public Sub New()
         Init()
+        db = New SqlDbIf(False)
     End Sub
 
     <Fact>
