@@ -223,6 +223,8 @@ Public Class MELTENEX0000
 
             ' The match is on KeyData, so F-keys held with Shift, Ctrl or Alt match no case. While
             ' a child control has focus, the form receives KeyDown only if KeyPreview is True.
+            ' F1～F12は処理済みにする(MonoのComboBoxは処理済みでないキーを二度フォームへ渡す)
+            If e.KeyData >= Keys.F1 AndAlso e.KeyData <= Keys.F12 Then e.Handled = True
             Select Case e.KeyData
                 Case Keys.F1
                     Call KeyDownF1()

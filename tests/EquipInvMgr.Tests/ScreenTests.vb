@@ -146,7 +146,7 @@ Public Class ScreenTests
         SeedStock()
         Dim file = IO.Path.GetTempFileName()
         Dim dialogs = Open(Forms.MELTENEX3000, Sub(f)
-                                                   Press(f, Keys.F1)
+                                                   PressInFocused(f, Keys.F1)
                                                    f.cmbDevice.Text = "ノ"
                                                    Press(f, Keys.F5)
                                                    CallPrivate(f, "ExportStock", file)

@@ -97,6 +97,17 @@ Public Module TestSupport
         CallPrivate(form, "OnKeyDown", New KeyEventArgs(key))
     End Sub
 
+    ''' <summary>
+    ''' Posts the key to the form's focused control (a drop-down box when a screen opens) through
+    ''' Mono's message queue, so it reaches the form's KeyDown as a key typed there does.
+    ''' </summary>
+    Public Sub PressInFocused(form As Form, key As Keys)
+        Dim xplat = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI")
+        Dim post = xplat.GetMethods(BindingFlags.NonPublic Or BindingFlags.Static).First(Function(m) m.Name = "PostMessage" AndAlso m.GetParameters().Length = 4)
+        post.Invoke(Nothing, {form.ActiveControl.Handle, [Enum].ToObject(xplat.Assembly.GetType("System.Windows.Forms.Msg"), &H100), New IntPtr(key), IntPtr.Zero})
+        Application.DoEvents()
+    End Sub
+
     Public Function CallPrivate(target As Object, name As String, ParamArray args() As Object) As Object
         Return target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, args)
     End Function
