@@ -27,7 +27,7 @@ Public Class IniFile
     Private Shared Function GetPrivateProfileInt(ByVal lpAppName As String, ByVal lpKeyName As String, ByVal nDefault As Integer, ByVal lpFileName As String) As Integer
     End Function
 
-    <DllImport("KERNEL32", EntryPoint:="WritePrivateProfileString", CharSet:=CharSet.Unicode)>
+    <DllImport("KERNEL32", EntryPoint:="WritePrivateProfileString", CharSet:=CharSet.Unicode, SetLastError:=True)>
     Private Shared Function WritePrivateProfileString(ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
     End Function
 
@@ -65,10 +65,10 @@ Public Class IniFile
                 If bErrCheck Then
                     Throw New ApplicationException(value & ":ファイルが見つかりません")
                 End If
-                sIniFile = value
+                sIniFile = Path.GetFullPath(value)
                 Return
             End If
-            sIniFile = value
+            sIniFile = Path.GetFullPath(value)
         End Set
     End Property
 
@@ -121,7 +121,7 @@ Public Class IniFile
         End If
         ' A return of 0 means the write failed.
         If intResult = 0 Then
-            Throw New ApplicationException("ＩＮＩファイルに値を設定できません" & vbCr & vbCr & "ＩＮＩファイル：" & sIniFile & vbCr & "値の名前［値］：" & sIniEntry & vbTab & "［" & sIniValue & "］" & vbCr & vbCr & "エラーコード：" & CStr(GetLastError()))
+            Throw New ApplicationException("ＩＮＩファイルに値を設定できません" & vbCr & vbCr & "ＩＮＩファイル：" & sIniFile & vbCr & "値の名前［値］：" & sIniEntry & vbTab & "［" & sIniValue & "］" & vbCr & vbCr & "エラーコード：" & CStr(Marshal.GetLastWin32Error()))
         End If
     End Sub
 End Class

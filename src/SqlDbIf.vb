@@ -199,6 +199,11 @@ Public Class SqlDbIf
 
 
             Using sqlcmd As New SqlCommand(sSql, cnn, tran)
+                If tot > -1 Then
+                    sqlcmd.CommandTimeout = tot
+                Else
+                    sqlcmd.CommandTimeout = CmdTimeout
+                End If
                 ret = sqlcmd.ExecuteReader()
             End Using
 
@@ -452,9 +457,9 @@ Public Class SqlDbIf
         tmp = Trim(tmp)
         tmp = regex.Replace(tmp, " ")
         tmp = Replace(tmp, """", "")
-        tmp = Replace(tmp, "'", "''")
         tmp = Replace(tmp, ",", "*")
         tmp = StrConv(tmp, VbStrConv.Wide)
+        tmp = Replace(tmp, "'", "''")
         If bAnd Then
             tmp = "'" & Replace(tmp, "　", " and ") & "'"
         Else
@@ -657,7 +662,7 @@ Public Class SqlDbIf
             sqlDatEsc = "null "
         Else
             If IsDate(val) Then
-                sqlDatEsc = "'" & String.Format(CDate(val), "yyyy/MM/dd HH:mm:ss") & "'"
+                sqlDatEsc = "'" & CDate(val).ToString("yyyy/MM/dd HH:mm:ss") & "'"
             Else
                 sqlDatEsc = "null "
             End If

@@ -8,6 +8,8 @@
  * a key always given, plus GetLastError. Files are UTF-8 on disk; reading accepts
  * "\n" or "\r\n", lines written end with "\r\n". Section and key names compare
  * case-insensitively (ASCII); whitespace around names and values is ignored.
+ * A failed write also leaves its Win32 error code in errno: that is where Mono reads
+ * Marshal.GetLastWin32Error from after a call declared with SetLastError:=True.
  */
 #include <ctype.h>
 #include <errno.h>
@@ -226,8 +228,8 @@ int WritePrivateProfileStringW(const uint16_t *app, const uint16_t *key, const u
     err = ok ? 0 : errno;
     if (fclose(f) != 0 && ok) { ok = 0; err = errno; }
 done:
-    if (!ok) last_error = win32_error(err);
     free(s); free(k); free(v); free(path); free(t);
+    if (!ok) errno = last_error = win32_error(err);
     return ok;
 }
 

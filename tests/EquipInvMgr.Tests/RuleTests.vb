@@ -34,7 +34,7 @@ Public Class RuleTests
         Assert.Equal("0 ", db.sqlBitEsc("x", False))
         Assert.Equal("null ", db.sqlDatEsc(""))
         Assert.Equal("null ", db.sqlDatEsc("not a date"))
-        Assert.Equal(#2024-01-02 03:04:05#, CDate(db.sqlDatEsc("2024/01/02 03:04:05").Trim("'"c)))
+        Assert.Equal("'2024/01/02 03:04:05'", db.sqlDatEsc("2024/01/02 03:04:05"))
         Assert.Equal(" ( '2024/01/05'<=d AND d<'2079/01/01') ", db.sqlDateRangeEsc("d", "2024/01/05", ""))
         Assert.Equal(" ( '1900/01/01'<=d AND d<'2024/01/06') ", db.sqlDateRangeEsc("d", "", "2024/01/05"))
         Assert.Equal("", db.sqlDateRangeEsc("d", "", "x"))
@@ -108,6 +108,13 @@ Public Class RuleTests
         Assert.Equal(-1, ini.nGetIniFile("Rule", "Text"))
         ini.bIniTypeNomal = True
         Dim saved = ini.IniFileName
+        ' A relative name stays the file that it named when it was set.
+        Dim cwd = IO.Directory.GetCurrentDirectory()
+        IO.Directory.SetCurrentDirectory(IO.Path.GetDirectoryName(saved))
+        ini.IniFileName = IO.Path.GetFileName(saved)
+        IO.Directory.SetCurrentDirectory(IO.Path.GetTempPath())
+        Assert.Equal("abc", ini.sGetIniFile("Rule", "Text"))
+        IO.Directory.SetCurrentDirectory(cwd)
         ini.IniFileName = "/no/such/dir/x.ini"
         Dim ex = Assert.Throws(Of ApplicationException)(Sub() ini.PutIniFile("S", "K", "V"))
         ini.IniFileName = saved
