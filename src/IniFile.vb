@@ -7,7 +7,7 @@ Public Class IniFile
     Public sDefaultString As String = "ERR"
     Public nDefaultInteger As Integer = -1
     Public bErrCheck As Boolean = True
-    Public bIniTypeNomal As Boolean = True
+    Public bIniTypeNormal As Boolean = True
     ''' <summary>
     ''' Longer values come back cut to 255 characters, because one character of the buffer holds the
     ''' terminator.
@@ -72,7 +72,7 @@ Public Class IniFile
         End Set
     End Property
 
-    Public Function sGetCurretDir() As String
+    Public Function sGetCurrentDir() As String
         Dim strDir As String = Directory.GetCurrentDirectory()
         Return strDir
     End Function
@@ -80,7 +80,7 @@ Public Class IniFile
     Public Function sGetIniFile(ByVal sIniSection As String, ByVal sIniEntry As String) As String
         Dim strValue As String
         Dim intLength As Integer
-        If bIniTypeNomal Then
+        If bIniTypeNormal Then
             intLength = GetPrivateProfileString(sIniSection, sIniEntry, sDefaultString, sDllBuff, BUFFER_SIZE, sIniFile)
             ' The API returns the number of characters copied, without the terminator. Left drops
             ' the rest of the buffer. A missing key yields sDefaultString ("ERR").
@@ -94,7 +94,7 @@ Public Class IniFile
 
     Public Function nGetIniFile(ByVal sIniSection As String, ByVal sIniEntry As String) As Integer
         Dim intValue As Integer
-        If bIniTypeNomal Then
+        If bIniTypeNormal Then
             ' A missing key returns nDefaultInteger (-1).
             intValue = GetPrivateProfileInt(sIniSection, sIniEntry, nDefaultInteger, sIniFile)
         Else
@@ -114,7 +114,7 @@ Public Class IniFile
 
     Public Sub PutIniFile(ByVal sIniSection As String, ByVal sIniEntry As String, ByVal sIniValue As String)
         Dim intResult As Integer
-        If bIniTypeNomal Then
+        If bIniTypeNormal Then
             intResult = WritePrivateProfileString(sIniSection, sIniEntry, sIniValue, sIniFile)
         Else
             intResult = WritePrivateProfileString(sIniSection, sIniEntry, sIniValue, sIniFile)

@@ -88,13 +88,13 @@ Public Class SqlDbIf
     End Sub
 
     Public Function RecordCount(ByVal sTable As String, _
-                                ByVal sWhrer As String) As Integer
+                                ByVal sWhere As String) As Integer
         Dim sSql As String
         Dim tot As Integer
 
         Try
 
-            sSql = "SELECT COUNT(*) FROM " & sTable & " WHERE " & sWhrer
+            sSql = "SELECT COUNT(*) FROM " & sTable & " WHERE " & sWhere
             Using sqlcmd As New SqlCommand(sSql, cnn, tran)
                 sqlcmd.CommandTimeout = CmdTimeout
                 tot = CInt(sqlcmd.ExecuteScalar())
@@ -104,13 +104,13 @@ Public Class SqlDbIf
             LastErrorCode = 0
 
         Catch ex As SqlException
-            LastErrorMessage = "Record Count Error:Table=" & sTable & ":Where=" & sWhrer & ", MSG:" & ex.Message
+            LastErrorMessage = "Record Count Error:Table=" & sTable & ":Where=" & sWhere & ", MSG:" & ex.Message
             LastErrorCode = ex.Number
             Throw New Exception(LastErrorMessage, ex)
 
         Catch ex As Exception
             tot = -1
-            LastErrorMessage = "Record Count Error:Table=" & sTable & ":Where=" & sWhrer & ", MSG:" & ex.Message
+            LastErrorMessage = "Record Count Error:Table=" & sTable & ":Where=" & sWhere & ", MSG:" & ex.Message
             Throw New Exception(LastErrorMessage, ex)
         End Try
 
@@ -119,10 +119,10 @@ Public Class SqlDbIf
 
     Public Function DLookup(ByVal sField As String, _
                             ByVal sTable As String, _
-                            ByVal sWhrer As String) As String
+                            ByVal sWhere As String) As String
         Dim tmp As String = ""
         Dim sSql As String
-        sSql = "SELECT " & sField & " FROM " & sTable & IIf(sWhrer <> "", " WHERE " & sWhrer, "")
+        sSql = "SELECT " & sField & " FROM " & sTable & IIf(sWhere <> "", " WHERE " & sWhere, "")
         Try
             Using sqlcmd As New SqlCommand(sSql, cnn, tran)
                 sqlcmd.CommandTimeout = CmdTimeout
@@ -139,12 +139,12 @@ Public Class SqlDbIf
             LastErrorCode = 0
 
         Catch ex As SqlException
-            LastErrorMessage = "DLookup Error:Table=" & sTable & ":Where=" & sWhrer & ", MSG:" & ex.Message
+            LastErrorMessage = "DLookup Error:Table=" & sTable & ":Where=" & sWhere & ", MSG:" & ex.Message
             LastErrorCode = ex.Number
             Throw New Exception(LastErrorMessage, ex)
 
         Catch ex As Exception
-            LastErrorMessage = "DLookup Error:Table=" & sTable & ":Where=" & sWhrer & ", MSG:" & ex.Message
+            LastErrorMessage = "DLookup Error:Table=" & sTable & ":Where=" & sWhere & ", MSG:" & ex.Message
             Throw New Exception(LastErrorMessage, ex)
         End Try
 

@@ -104,9 +104,9 @@ Public Class RuleTests
         Assert.Equal("ERR", ini.sGetIniFile("None", "Key"))
         Assert.Equal(-1, ini.nGetIniFile("None", "Key"))
         ini.PutIniFile("Rule", "Text", "abc")
-        ini.bIniTypeNomal = False
+        ini.bIniTypeNormal = False
         Assert.Equal(-1, ini.nGetIniFile("Rule", "Text"))
-        ini.bIniTypeNomal = True
+        ini.bIniTypeNormal = True
         Dim saved = ini.IniFileName
         ' A relative name stays the file that it named when it was set.
         Dim cwd = IO.Directory.GetCurrentDirectory()
