@@ -73,8 +73,7 @@ Public Class IniFile
     End Property
 
     Public Function sGetCurrentDir() As String
-        Dim strDir As String = Directory.GetCurrentDirectory()
-        Return strDir
+        Return Directory.GetCurrentDirectory()
     End Function
 
     Public Function sGetIniFile(ByVal sIniSection As String, ByVal sIniEntry As String) As String

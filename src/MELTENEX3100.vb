@@ -199,7 +199,7 @@ Public Class MELTENEX3100
                 sql &= "memo = " & db.sqlStrEsc(tbMemo.Text) & ", "
                 ' Server time is used, not the client clock.
                 sql &= "update_date = GETDATE(), "
-                sql &= "update_user = " & db.sqlStrEsc(CStr(MELTENEXCommon.GetSystemUserName())) & " "
+                sql &= "update_user = " & db.sqlStrEsc(MELTENEXCommon.GetSystemUserName()) & " "
                 sql &= "WHERE tag_id = " & db.sqlStrEsc(tagId)
 
                 Dim recCnt As Long = db.ExecuteSql(sql, -1)
