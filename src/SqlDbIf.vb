@@ -193,7 +193,7 @@ Public Class SqlDbIf
 
     End Function
 
-    Public Function GetExecuteReader(ByVal sSql As String, Optional tot As Integer = (-1)) As SqlDataReader
+    Public Function GetExecuteReader(ByVal sSql As String, Optional tot As Integer = -1) As SqlDataReader
         Dim ret As SqlDataReader = Nothing
         Try
 
@@ -224,7 +224,7 @@ Public Class SqlDbIf
 
     End Function
 
-    Public Function ExecuteScalar(ByVal sSql As String, Optional tot As Integer = (-1)) As Object
+    Public Function ExecuteScalar(ByVal sSql As String, Optional tot As Integer = -1) As Object
 
         Dim ret As Object
 
