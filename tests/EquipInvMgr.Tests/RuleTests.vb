@@ -1,6 +1,6 @@
 ''' <summary>
-''' The rules and error paths the jobs rest on: SqlDbIf's escapes, transactions and errors, form
-''' arguments, the INI defaults and the item file's failures.
+''' What the screens rest on: SqlDbIf's escapes, transactions and errors, form arguments, the INI
+''' defaults and the item file's failures.
 ''' </summary>
 Public Class RuleTests
     Private ReadOnly db As SqlDbIf

@@ -1,5 +1,5 @@
 ''' <summary>
-''' One test a job, through the screens as the program opens them.
+''' What each screen does, through the screens as the program opens them.
 ''' </summary>
 Public Class ScreenTests
     Private ReadOnly itemFile As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data", "items.xlsx")
