@@ -1,7 +1,3 @@
-''' <summary>
-''' Members number 0 to 9 in declaration order, so inserting or reordering a member renumbers every
-''' member after it.
-''' </summary>
 Module MELTENEXStock
     'CSVファイル 在庫台帳ファイル名
     Public ReadOnly Property CSV_FILE_STOCK_NAME As String
@@ -12,6 +8,10 @@ Module MELTENEXStock
     'フィルタによって取得可能な在庫データの行数最大
     Public ReadOnly FILTER_STOCK_MAXIMUM_COUNT As Integer = 10000
 
+    ''' <summary>
+    ''' Members number 0 to 9 in declaration order, so inserting or reordering a member renumbers every
+    ''' member after it.
+    ''' </summary>
     Public Enum STOCK_COLUMNS
         CATEGORY    'カテゴリ
         DEVICE      '機器名
